@@ -111,10 +111,16 @@ Public Class Form1Tests
     <Fact> Sub Quit_FecharGerenciadorInTrayMenuEndsTheManager()
         Dim manager = Process.Start(New ProcessStartInfo("mono", """Gerenciador QuareVo.exe""") With {.UseShellExecute = False})
         Assert.Equal(0, WaitForWindow("--pid " & manager.Id))
+        ' The only tray icon, at the right end of trayer's bar at the top of the screen; its menu opens beside it.
+        ' A click that comes before the icon is in the tray is lost: try again.
         Threading.Thread.Sleep(2000)
         Assert.False(manager.HasExited)
-        ' The only tray icon, at the right of trayer's bar on stubs/host's 1024x768 screen; its menu opens beside it.
-        Run("xdotool", "mousemove 1010 12 click 3 sleep 1 mousemove 890 24 click 1")
-        Assert.True(manager.WaitForExit(10000))
+        For attempt = 1 To 5
+            Run("sh", "-c ""eval $(xdotool getdisplaygeometry --shell); xdotool key Escape mousemove $((WIDTH - 14)) 12 click 3 sleep 1 mousemove $((WIDTH - 134)) 24 click 1""")
+            If manager.WaitForExit(3000) Then Return
+        Next
+        Dim screen = Process.Start(New ProcessStartInfo("sh", "-c ""xdotool getdisplaygeometry search --onlyvisible --name . getwindowname %@""") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        manager.Kill()
+        Assert.Fail("Still running; the screen and its windows: " & screen.StandardOutput.ReadToEnd())
     End Sub
 End Class
