@@ -31,8 +31,10 @@ Public Class Form1
     End Sub
 
     Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        Me.WindowState = FormWindowState.Minimized
-        e.Cancel = True
+        If e.CloseReason = CloseReason.UserClosing Then
+            Me.WindowState = FormWindowState.Minimized
+            e.Cancel = True
+        End If
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked

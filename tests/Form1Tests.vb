@@ -106,6 +106,10 @@ Public Class Form1Tests
         Application.DoEvents()
         Assert.False(f.Visible)
         Assert.False(f.IsDisposed)
+        ' Only the user's close is turned into a hide: a shutdown or logoff may close the manager.
+        Dim shutdown As New FormClosingEventArgs(CloseReason.WindowsShutDown, False)
+        Raise(f, "OnFormClosing", shutdown)
+        Assert.False(shutdown.Cancel)
     End Sub
 
     <Fact> Sub Quit_FecharGerenciadorInTrayMenuEndsTheManager()
