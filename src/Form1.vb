@@ -40,13 +40,13 @@ Public Class Form1
     Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         Tool_notificacao.Text = "Atualizando sistema..."
         Try
-            Dim File As New WebClient
-            File.Credentials = New NetworkCredential("usuario_ftp", "<FTP_PASSWORD>")
-            Dim DownloadFile() As Byte =
-                File.DownloadData("ftp://usuario_ftp@ftp.updates.example/Lumina/UpdateSystem/QuareVo.exe")
+            Dim ClienteFtp As New WebClient
+            ClienteFtp.Credentials = New NetworkCredential("usuario_ftp", "<FTP_PASSWORD>")
+            Dim Arquivo() As Byte =
+                ClienteFtp.DownloadData("ftp://usuario_ftp@ftp.updates.example/Lumina/UpdateSystem/QuareVo.exe")
             Dim fs As System.IO.FileStream
             fs = System.IO.File.Create("C:\Programa Lumina\Database\QuareVo.exe")
-            fs.Write(DownloadFile, 0, DownloadFile.Length)
+            fs.Write(Arquivo, 0, Arquivo.Length)
             fs.Close()
             Process.Start("C:\Programa Lumina\Database\QuareVo.exe")
             Tool_notificacao.Text = ""
