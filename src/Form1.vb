@@ -67,9 +67,8 @@ Public Class Form1
 
     Private Sub FecharGerenciadorToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FecharGerenciadorToolStripMenuItem.Click
         Dim nomeProcesso As String
-        Dim s As Process() = Process.GetProcesses()
 
-        For Each proc As Process In s
+        For Each proc As Process In Process.GetProcesses()
 
             nomeProcesso = proc.ProcessName
 
