@@ -1,4 +1,4 @@
-' The jobs of ../shared/jobs.md, run under stubs/host.
+' The program's jobs (start, restore, Iniciar QuareVo, hide to tray, quit), run under stubs/host.
 Public Class Form1Tests
     Implements IDisposable
     Const QuareVo = "/Programa Lumina/Database/QuareVo.exe"
